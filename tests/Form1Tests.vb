@@ -147,6 +147,7 @@ Public Class Form1Tests
     Public Sub AddNewLine_AppendsEmptyRow()
         Dim form As Form1 = Open("a,b,c" & NL)
         Click(form, "btnAddNewLine")
+        Assert.False(Grid(form).Rows(1).IsNewRow)
         Assert.Equal("", Convert.ToString(Grid(form).Rows(1).Cells(0).Value))
         Assert.Equal("a,b,c" & NL & ",," & NL, Saved(form))
     End Sub
