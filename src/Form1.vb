@@ -97,6 +97,8 @@ Public Class Form1
             For i As Integer = 0 To numColumns - 1
                 Dim columnName As String = "Column" & i.ToString()
                 dgvCSV.Columns.Add(columnName, columnName)
+                ' Sorting would reorder the grid rows only, and rows are matched to csvData by index.
+                dgvCSV.Columns(columnName).SortMode = DataGridViewColumnSortMode.NotSortable
             Next
 
             ' Populate the data grid view with the CSV data

@@ -67,6 +67,13 @@ Public Class Form1Tests
         Return captions
     End Function
 
+    ''' <summary>Clicks the first column's header, as a user does to sort by it.</summary>
+    Private Sub ClickHeader(dgv As DataGridView)
+        Dim click As New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)
+        Dim flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", flags).Invoke(dgv, New Object() {New DataGridViewCellMouseEventArgs(0, -1, 0, 0, click)})
+    End Sub
+
     Private Sub EditCell(form As Form1, row As Integer, column As Integer, text As String)
         Dim dgv As DataGridView = Grid(form)
         dgv.CurrentCell = dgv.Rows(row).Cells(column)
@@ -168,15 +175,16 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub DeleteLine_RemovesSelectedRow()
-        Dim form As Form1 = Open("a,b" & NL & "c,d" & NL & "e,f" & NL)
+        Dim form As Form1 = Open("a,b" & NL & "e,f" & NL & "c,d" & NL)
         Dim dgv As DataGridView = Grid(form)
+        ClickHeader(dgv)
         dgv.ClearSelection()
         Click(form, "btnDeleteLine")
-        Assert.Equal("a,b" & NL & "c,d" & NL & "e,f" & NL, Saved(form))
+        Assert.Equal("a,b" & NL & "e,f" & NL & "c,d" & NL, Saved(form))
         dgv.Rows(1).Selected = True
         Click(form, "btnDeleteLine")
-        Assert.Equal("e", dgv.Rows(1).Cells(0).Value)
-        Assert.Equal("a,b" & NL & "e,f" & NL, Saved(form))
+        Assert.Equal("c", dgv.Rows(1).Cells(0).Value)
+        Assert.Equal("a,b" & NL & "c,d" & NL, Saved(form))
     End Sub
 
     <Fact>
