@@ -75,6 +75,8 @@ Partial Class Form1
         '
         'dgvCSV
         '
+        Me.dgvCSV.AllowUserToAddRows = False
+        Me.dgvCSV.AllowUserToDeleteRows = False
         Me.dgvCSV.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)

@@ -179,6 +179,10 @@ Public Class Form1
         If rowIndex >= 0 AndAlso rowIndex < dgvCSV.RowCount AndAlso colIndex >= 0 AndAlso colIndex < dgvCSV.ColumnCount Then
             ' Convert.ToString turns an emptied cell (Nothing) into "".
             Dim newValue As String = Convert.ToString(dgvCSV.Rows(rowIndex).Cells(colIndex).Value)
+            ' A line read with fewer fields than the first gets empty fields up to the edited one.
+            If colIndex >= csvData(rowIndex).Count Then
+                csvData(rowIndex).AddRange(New String(colIndex - csvData(rowIndex).Count) {})
+            End If
             csvData(rowIndex)(colIndex) = newValue
 
             ' Display a message indicating that the cell has been edited

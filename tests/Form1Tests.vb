@@ -128,10 +128,12 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub EditCell_IsWhatSaveWrites()
-        Dim form As Form1 = Open("a,b,c" & NL & "1,2,3" & NL)
+        Dim form As Form1 = Open("a,b,c" & NL & "1,2,3" & NL & "4" & NL)
         EditCell(form, 1, 0, "x")
         EditCell(form, 0, 2, "")
-        Assert.Equal("a,b," & NL & "x,2,3" & NL, Saved(form))
+        ' The grid's last row is the file's short last line, which gets the fields up to the edit.
+        EditCell(form, Grid(form).RowCount - 1, 2, "y")
+        Assert.Equal("a,b," & NL & "x,2,3" & NL & "4,,y" & NL, Saved(form))
     End Sub
 
     <Fact>
