@@ -148,7 +148,13 @@ Public Class Form1
 
     Private Sub ModifyColumnButton_Click(sender As Object, e As EventArgs) Handles ModifyColumnButton.Click
         ' CInt rounds a decimal entry to even, for example "2.5" becomes 2.
-        Dim columnIndex As Integer = CInt(ColumnIndexTextBox.Text)
+        Dim columnIndex As Integer
+        Try
+            columnIndex = CInt(ColumnIndexTextBox.Text)
+        Catch ex As Exception
+            HandleError("Error modifying column: " & ex.Message)
+            Return
+        End Try
         Dim newValue As String = NewValueTextBox.Text
 
         ' Modify the column value for all rows

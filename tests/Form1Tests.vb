@@ -145,6 +145,8 @@ Public Class Form1Tests
             Click(form, "ModifyColumnButton")
             Assert.Equal("a,b,c" & NL & "1,2,3" & NL, Saved(form))
         Next
+        Ctl(form, "ColumnIndexTextBox").Text = ""
+        Assert.Equal({"Error"}, Messages(Sub() Click(form, "ModifyColumnButton")))
         Ctl(form, "ColumnIndexTextBox").Text = "1"
         Click(form, "ModifyColumnButton")
         Assert.Equal("Column 1 modified for all rows.", Status(form))
