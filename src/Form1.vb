@@ -220,6 +220,11 @@ Public Class Form1
     ''' columns the new line saves as ",,".
     ''' </summary>
     Private Sub btnAddNewLine_Click(sender As Object, e As EventArgs) Handles btnAddNewLine.Click
+        If dgvCSV.ColumnCount = 0 Then
+            HandleError("Please load a CSV file first.")
+            Return
+        End If
+
         ' Add a new line to the DataGridView
         dgvCSV.Rows.Add(New String(dgvCSV.ColumnCount - 1) {})
 

@@ -156,6 +156,9 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub AddNewLine_AppendsEmptyRow()
+        Dim blank As New Form1()
+        blank.Show()
+        Assert.Equal({"Error"}, Messages(Sub() Click(blank, "btnAddNewLine")))
         Dim form As Form1 = Open("a,b,c" & NL)
         Click(form, "btnAddNewLine")
         Assert.False(Grid(form).Rows(1).IsNewRow)
