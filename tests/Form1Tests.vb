@@ -62,8 +62,11 @@ Public Class Form1Tests
                                    Next
                                End Sub
         timer.Start()
-        action()
-        timer.Stop()
+        Try
+            action()
+        Finally
+            timer.Stop()
+        End Try
         Return captions
     End Function
 
@@ -95,7 +98,7 @@ Public Class Form1Tests
         Dim form As Form1 = Open("a,b,c" & NL & "1,2,3" & NL)
         Dim dgv As DataGridView = Grid(form)
         Assert.Equal({"Column0", "Column1", "Column2"}, dgv.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.Name))
-        Assert.Equal(2, dgv.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+        Assert.Equal(2, dgv.RowCount)
         Assert.Equal("a", dgv.Rows(0).Cells(0).Value)
         Assert.Equal("3", dgv.Rows(1).Cells(2).Value)
         Dim name As String = Path.GetFileName(csvPath)
