@@ -23,8 +23,8 @@ Partial Class Form1
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form1))
-        Me.LoadCSVToolStripMenuItem = New System.Windows.Forms.Button()
-        Me.SaveCSVToolStripMenuItem = New System.Windows.Forms.Button()
+        Me.LoadCSVButton = New System.Windows.Forms.Button()
+        Me.SaveCSVButton = New System.Windows.Forms.Button()
         Me.ModifyColumnButton = New System.Windows.Forms.Button()
         Me.dgvCSV = New System.Windows.Forms.DataGridView()
         Me.NewValueTextBox = New System.Windows.Forms.TextBox()
@@ -42,25 +42,25 @@ Partial Class Form1
         CType(Me.dgvCSV, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
-        'LoadCSVToolStripMenuItem
+        'LoadCSVButton
         '
-        Me.LoadCSVToolStripMenuItem.Font = New System.Drawing.Font("Arial Narrow", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LoadCSVToolStripMenuItem.Location = New System.Drawing.Point(3, 4)
-        Me.LoadCSVToolStripMenuItem.Name = "LoadCSVToolStripMenuItem"
-        Me.LoadCSVToolStripMenuItem.Size = New System.Drawing.Size(144, 34)
-        Me.LoadCSVToolStripMenuItem.TabIndex = 0
-        Me.LoadCSVToolStripMenuItem.Text = "Load CSV"
-        Me.LoadCSVToolStripMenuItem.UseVisualStyleBackColor = True
+        Me.LoadCSVButton.Font = New System.Drawing.Font("Arial Narrow", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LoadCSVButton.Location = New System.Drawing.Point(3, 4)
+        Me.LoadCSVButton.Name = "LoadCSVButton"
+        Me.LoadCSVButton.Size = New System.Drawing.Size(144, 34)
+        Me.LoadCSVButton.TabIndex = 0
+        Me.LoadCSVButton.Text = "Load CSV"
+        Me.LoadCSVButton.UseVisualStyleBackColor = True
         '
-        'SaveCSVToolStripMenuItem
+        'SaveCSVButton
         '
-        Me.SaveCSVToolStripMenuItem.Font = New System.Drawing.Font("Arial Narrow", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.SaveCSVToolStripMenuItem.Location = New System.Drawing.Point(153, 4)
-        Me.SaveCSVToolStripMenuItem.Name = "SaveCSVToolStripMenuItem"
-        Me.SaveCSVToolStripMenuItem.Size = New System.Drawing.Size(144, 34)
-        Me.SaveCSVToolStripMenuItem.TabIndex = 1
-        Me.SaveCSVToolStripMenuItem.Text = "Save CSV"
-        Me.SaveCSVToolStripMenuItem.UseVisualStyleBackColor = True
+        Me.SaveCSVButton.Font = New System.Drawing.Font("Arial Narrow", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.SaveCSVButton.Location = New System.Drawing.Point(153, 4)
+        Me.SaveCSVButton.Name = "SaveCSVButton"
+        Me.SaveCSVButton.Size = New System.Drawing.Size(144, 34)
+        Me.SaveCSVButton.TabIndex = 1
+        Me.SaveCSVButton.Text = "Save CSV"
+        Me.SaveCSVButton.UseVisualStyleBackColor = True
         '
         'ModifyColumnButton
         '
@@ -217,8 +217,8 @@ Partial Class Form1
         Me.Controls.Add(Me.NewValueTextBox)
         Me.Controls.Add(Me.dgvCSV)
         Me.Controls.Add(Me.ModifyColumnButton)
-        Me.Controls.Add(Me.SaveCSVToolStripMenuItem)
-        Me.Controls.Add(Me.LoadCSVToolStripMenuItem)
+        Me.Controls.Add(Me.SaveCSVButton)
+        Me.Controls.Add(Me.LoadCSVButton)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "Form1"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
@@ -229,8 +229,8 @@ Partial Class Form1
 
     End Sub
 
-    Friend WithEvents LoadCSVToolStripMenuItem As Button
-    Friend WithEvents SaveCSVToolStripMenuItem As Button
+    Friend WithEvents LoadCSVButton As Button
+    Friend WithEvents SaveCSVButton As Button
     Friend WithEvents ModifyColumnButton As Button
     Friend WithEvents dgvCSV As DataGridView
     Friend WithEvents NewValueTextBox As TextBox

@@ -23,7 +23,7 @@ Public Class Form1
     End Sub
 
 
-    Private Sub LoadCSVToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LoadCSVToolStripMenuItem.Click
+    Private Sub LoadCSVButton_Click(sender As Object, e As EventArgs) Handles LoadCSVButton.Click
         Dim openDialog As New OpenFileDialog()
         openDialog.Filter = "CSV Files (*.csv)|*.csv|All Files (*.*)|*.*"
         If openDialog.ShowDialog() = DialogResult.OK Then
@@ -113,7 +113,7 @@ Public Class Form1
             lblDirectory.Text = System.IO.Path.GetDirectoryName(filePath) & "\" & Text
 
             ' Enable the "Save CSV" button
-            SaveCSVToolStripMenuItem.Enabled = True
+            SaveCSVButton.Enabled = True
 
         Catch ex As Exception
             HandleError("Error loading CSV file: " & ex.Message)
@@ -121,7 +121,7 @@ Public Class Form1
     End Sub
 
 
-    Private Sub SaveCSVToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveCSVToolStripMenuItem.Click
+    Private Sub SaveCSVButton_Click(sender As Object, e As EventArgs) Handles SaveCSVButton.Click
         If csvFilePath = "" Then
             MessageBox.Show("Please load a CSV file first.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return

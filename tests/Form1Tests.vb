@@ -45,7 +45,7 @@ Public Class Form1Tests
 
     ''' <summary>Clicks Save CSV and returns the file's text; a BOM would show in it.</summary>
     Private Function Saved(form As Form1) As String
-        Click(form, "SaveCSVToolStripMenuItem")
+        Click(form, "SaveCSVButton")
         Return Encoding.UTF8.GetString(File.ReadAllBytes(csvPath))
     End Function
 
@@ -104,7 +104,7 @@ Public Class Form1Tests
         Dim name As String = Path.GetFileName(csvPath)
         Assert.Equal("CSV file loaded successfully: " & name, Status(form))
         Assert.Equal(Path.GetDirectoryName(csvPath) & "\" & name, Ctl(form, "lblDirectory").Text)
-        Assert.True(Ctl(form, "SaveCSVToolStripMenuItem").Enabled)
+        Assert.True(Ctl(form, "SaveCSVButton").Enabled)
         Assert.Equal(100, DirectCast(Ctl(form, "ProgressBar1"), ProgressBar).Value)
     End Sub
 
@@ -126,7 +126,7 @@ Public Class Form1Tests
     Public Sub SaveCsv_BeforeLoadShowsOneErrorOnly()
         Dim form As New Form1()
         form.Show()
-        Assert.Equal({"Error"}, Messages(Sub() Click(form, "SaveCSVToolStripMenuItem")))
+        Assert.Equal({"Error"}, Messages(Sub() Click(form, "SaveCSVButton")))
     End Sub
 
     <Fact>
