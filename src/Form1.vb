@@ -264,7 +264,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Arranging.Click
+    Private Sub Arranging_Click(sender As Object, e As EventArgs) Handles Arranging.Click
         ' Adjust the column widths to fit the column names and content
         For Each column As DataGridViewColumn In dgvCSV.Columns
             ' AllCells keeps re-fitting widths as content changes, and the user cannot drag these
