@@ -106,11 +106,11 @@ Public Class Form1
                 dgvCSV.Rows.Add(row.ToArray())
             Next
 
-            Dim Text As String = System.IO.Path.GetFileName(filePath)
+            Dim fileName As String = System.IO.Path.GetFileName(filePath)
 
             ' Display a message indicating that the CSV file has been loaded
-            lblLoadingStatus.Text = "CSV file loaded successfully: " & Text
-            lblDirectory.Text = System.IO.Path.GetDirectoryName(filePath) & "\" & Text
+            lblLoadingStatus.Text = "CSV file loaded successfully: " & fileName
+            lblDirectory.Text = System.IO.Path.GetDirectoryName(filePath) & "\" & fileName
 
             ' Enable the "Save CSV" button
             SaveCSVButton.Enabled = True
