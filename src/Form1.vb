@@ -84,8 +84,7 @@ Public Class Form1
                     lineNumber += 1
 
                     ' Update the progress bar value
-                    Dim progressPercentage As Integer = CInt((lineNumber / totalLines) * 100)
-                    backgroundWorker.ReportProgress(progressPercentage)
+                    backgroundWorker.ReportProgress(CInt((lineNumber / totalLines) * 100))
 
                 End While
             End Using
@@ -133,8 +132,7 @@ Public Class Form1
             Using writer As New StreamWriter(csvFilePath, False, New UTF8Encoding(False))
                 ' Write the CSV data to the file without quotes
                 For Each row As List(Of String) In csvData
-                    Dim rowData As String = String.Join(",", row)
-                    writer.WriteLine(rowData)
+                    writer.WriteLine(String.Join(",", row))
                 Next
             End Using
 
